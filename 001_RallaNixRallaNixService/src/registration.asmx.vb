@@ -494,3 +494,53 @@ Public Class GetResellersCompletedEventArgs
         End Get
     End Property
 End Class
+
+''' <summary>
+''' Carries the Boolean result of an asynchronous AddLicensesToSerial call. Reading Result throws
+''' if the call failed or was cancelled.
+''' </summary>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.2046.0"),  _
+ System.Diagnostics.DebuggerStepThroughAttribute(),  _
+ System.ComponentModel.DesignerCategoryAttribute("code")>  _
+Public Class AddLicensesToSerialCompletedEventArgs
+    Inherits System.ComponentModel.AsyncCompletedEventArgs
+    
+    Private results() As Object
+    
+    Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+        MyBase.New(exception, cancelled, userState)
+        Me.results = results
+    End Sub
+    
+    Public ReadOnly Property Result() As Boolean
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(0),Boolean)
+        End Get
+    End Property
+End Class
+
+''' <summary>
+''' Handlers of the Completed events of class registration: the proxy as sender, and the args
+''' that its On...OperationCompleted method raises.
+''' </summary>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.2046.0")>  _
+Public Delegate Sub RegisterSerialCompletedEventHandler(ByVal sender As Object, ByVal e As RegisterSerialCompletedEventArgs)
+
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.2046.0")>  _
+Public Delegate Sub GetSerialCompletedEventHandler(ByVal sender As Object, ByVal e As GetSerialCompletedEventArgs)
+
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.2046.0")>  _
+Public Delegate Sub GetProductListCompletedEventHandler(ByVal sender As Object, ByVal e As GetProductListCompletedEventArgs)
+
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.2046.0")>  _
+Public Delegate Sub AddSerialCompletedEventHandler(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
+
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.2046.0")>  _
+Public Delegate Sub GetResellersCompletedEventHandler(ByVal sender As Object, ByVal e As GetResellersCompletedEventArgs)
+
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.2046.0")>  _
+Public Delegate Sub RegisterSnapInToolCompletedEventHandler(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
+
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.2046.0")>  _
+Public Delegate Sub AddLicensesToSerialCompletedEventHandler(ByVal sender As Object, ByVal e As AddLicensesToSerialCompletedEventArgs)
