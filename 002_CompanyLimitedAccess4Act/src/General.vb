@@ -221,8 +221,9 @@ Partial Module General
 
         ' déclaration des variables
         Dim lRet As Long
-        ' With errors ignored and no positive result, an empty string is returned. Trim strips the
-        ' space padding of the 1024-character buffer.
+        ' With errors ignored and no positive result, an empty string is returned. The API writes
+        ' the name and a null into the space-padded 1024-character buffer and returns the name's
+        ' length, so only that many characters are kept.
         Dim sLongFilename As String
 
         ' on initialise la valeur de retour
@@ -243,7 +244,7 @@ Partial Module General
         '  a réussi.
         If lRet > 0 Then
             ' elle a réussi, retourner le nom long
-            GetLongFilename = Trim(sLongFilename)
+            GetLongFilename = Trim(Left(sLongFilename, lRet))
         Else
             ' sinon, retourner une chaîne vide
             GetLongFilename = ""
