@@ -4,11 +4,11 @@ Partial Module General
     ''' When the array is Nothing, it becomes a one-element array holding the item. Errors are shown
     ''' in a message box rather than raised.
     ''' </summary>
-    Public Sub AddItemToArray(ByRef TheArray() As System.Array, ByVal Item As Object)
+    Public Sub AddItemToArray(ByRef TheArray() As Object, ByVal Item As Object)
         On Error GoTo Err_Handler
 
         Dim i As Integer
-        Dim temp() As System.Array
+        Dim temp() As Object
 
         If TheArray Is Nothing Then
             ReDim TheArray(0)
@@ -54,8 +54,8 @@ Partial Module General
             End Try
             Try
                 ' A minus sign is kept only before anything else is kept, so "-12" stays "-12" but
-                ' "1-2" becomes "12" unless math operators are allowed.
-                If AllowNegatives And ch.ToString() = "-" And sFinal.Trim().Length = 0 Then sFinal &= ch
+                ' "1-2" becomes "12" unless math operators are allowed, which keep every minus once.
+                If AllowNegatives And Not AllowMathOperators And ch.ToString() = "-" And sFinal.Trim().Length = 0 Then sFinal &= ch
             Catch ex As Exception
 
             End Try
@@ -122,12 +122,14 @@ Partial Module General
                         wordbegin = True
                     End If
                 Case Delimiter
-                    ' A delimiter inside qualifiers is dropped rather than kept, so aaa,"ab, c"
-                    ' gives the fields aaa and ab c.
+                    ' A delimiter inside qualifiers is kept in the field, so aaa,"ab, c"
+                    ' gives the fields aaa and ab, c.
                     If wordbegin Then 'delimiter outside quotes
                         myarray.Add(New MySection(tmpstring))
                         tmpstring = ""
                         intfieldcount = intfieldcount + 1
+                    Else
+                        tmpstring = tmpstring & currentchar
                     End If
                 Case Else
                     tmpstring = tmpstring & currentchar

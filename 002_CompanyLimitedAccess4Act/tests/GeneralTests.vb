@@ -2,11 +2,11 @@ Public Class GeneralTests
 
     <Fact>
     Public Sub AddItemToArrayAppendsAfterTheLastItem()
-        Dim items() As Array = Nothing
+        Dim items() As Object = Nothing
         AddItemToArray(items, New Integer() {1})
-        AddItemToArray(items, New String() {"b"})
+        AddItemToArray(items, "b")
         Assert.Equal(2, items.Length)
-        Assert.Equal("b", items(1).GetValue(0))
+        Assert.Equal("b", items(1))
     End Sub
 
     <Fact>
@@ -21,6 +21,7 @@ Public Class GeneralTests
     Public Sub JustNumbersKeepsAMinusOnlyBeforeAnythingElseIsKept()
         Assert.Equal("-12", JustNumbers("x-12", AllowNegatives:=True))
         Assert.Equal("12", JustNumbers("1-2", AllowNegatives:=True))
+        Assert.Equal("-1-2", JustNumbers("-1-2", AllowNegatives:=True, AllowMathOperators:=True))
     End Sub
 
     <Fact>
@@ -49,8 +50,8 @@ Public Class GeneralTests
     End Sub
 
     <Fact>
-    Public Sub SplitDelimitedLineDropsADelimiterInsideQualifiers()
-        Assert.Equal({"aaa", "ab c", "ddd"}, Fields("aaa,""ab, c"",ddd", ","))
+    Public Sub SplitDelimitedLineKeepsADelimiterInsideQualifiers()
+        Assert.Equal({"aaa", "ab, c", "ddd"}, Fields("aaa,""ab, c"",ddd", ","))
     End Sub
 
     <Fact>
