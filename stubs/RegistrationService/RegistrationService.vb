@@ -42,7 +42,7 @@ Public Module RegistrationService
         Catch ex As XmlException
             reason = "Not a SOAP request: " & ex.Message
         End Try
-        context.Response.StatusCode = 500
+        context.Response.StatusCode = HttpStatusCode.InternalServerError
         context.Response.ContentType = "text/xml; charset=utf-8"
         Using writer As XmlWriter = XmlWriter.Create(context.Response.OutputStream, New XmlWriterSettings With {.Encoding = New Text.UTF8Encoding(False)})
             writer.WriteStartElement("soap", "Envelope", SoapNamespace)
