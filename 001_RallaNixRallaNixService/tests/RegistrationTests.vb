@@ -19,7 +19,7 @@ Public Class RegistrationTests
         standIn.Close()
     End Sub
 
-    ' Raises the Completed event's args of one Async call, once the call has finished.
+    ' Starts one Async call, waits for its Completed event and returns the event's args.
     Private Shared Function Completion(Of T As ComponentModel.AsyncCompletedEventArgs)(ByVal start As Action(Of Action(Of Object, T))) As T
         Dim result As T = Nothing
         Dim completed As New Threading.ManualResetEvent(False)
